@@ -318,6 +318,9 @@ Public Class frmDBConn
                     If sConnString(I).Length > 14 AndAlso sConnString(I).Substring(0, 14) = "Max Pool Size=" Then
                         txtConnPool.Text = sConnString(I).Substring(14)
                     End If
+                    If sConnString(I).Length > 14 AndAlso sConnString(I).Substring(0, 14) = "Min Pool Size=" Then
+                        txtMinPool.Text = sConnString(I).Substring(14)
+                    End If
 
                     If sConnString(I).Length > 19 AndAlso sConnString(I).Substring(0, 19) = "Connection TimeOut=" Then
                         txtConnTimeOut.Text = sConnString(I).Substring(19)
@@ -579,7 +582,7 @@ Public Class frmDBConn
                 End If
 
             ElseIf chkMySQL.Checked Then
-                sConString = "server=" + txtServerName.Text.Trim + ";User=" + txtUserID.Text.Trim + ";Password= " + txtPassword.Text.Trim + ";Database=" + txtDBName.Text.Trim
+                sConString = "Server=" + txtServerName.Text.Trim + ";User ID=" + txtUserID.Text.Trim + ";Password= " + txtPassword.Text.Trim + ";database=" + txtDBName.Text.Trim
             End If
 
 
