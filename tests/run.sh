@@ -1,6 +1,7 @@
 #!/usr/bin/env bash
-# Installs what is missing (as root), starts Xvfb when there is no display and a throwaway MariaDB
-# server on 127.0.0.1:3306, then builds and runs the tests.
+# Installs what is missing (as root), starts Xvfb when there is no display, a throwaway MariaDB
+# server on 127.0.0.1:3306 and the SQL Server stand-in on 127.0.0.1:14330, builds the Oracle client
+# library stand-in, then builds and runs the tests.
 set -euo pipefail
 cd "$(dirname "$0")/.."
 packages="mono-devel libmono-system-windows-forms4.0-cil libmono-oracle4.0-cil xvfb mariadb-server"
@@ -20,4 +21,8 @@ mariadbd --no-defaults --user=root --datadir="$db" --socket="$db/sock" --bind-ad
 for _ in $(seq 60); do mariadb-admin --no-defaults -S "$db/sock" ping >/dev/null 2>&1 && break; sleep 1; done
 mariadb --no-defaults -S "$db/sock" -u root -e "DELETE FROM mysql.global_priv WHERE User = ''; FLUSH PRIVILEGES;
   CREATE DATABASE dbconn; CREATE USER dbconn IDENTIFIED BY 'dbconn-pw'; GRANT ALL ON dbconn.* TO dbconn;"
+dotnet build stubs/tds -nologo -v q >/dev/null
+mono stubs/tds/bin/Debug/net48/TdsStandIn.exe 14330 dbconn dbconn-pw &
+gcc -shared -fPIC -o stubs/oci/libclntsh.so stubs/oci/oci.c
+export LD_LIBRARY_PATH=$PWD/stubs/oci DBCONN_OCI_LOGIN=dbconn/dbconn-pw@DBCONN
 dotnet test tests/DBConn.Tests

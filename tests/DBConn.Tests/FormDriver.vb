@@ -13,6 +13,13 @@ Module FormDriver
         Return form
     End Function
 
+    Sub Fill(ByVal form As frmDBConn, ByVal sServer As String, ByVal sDatabase As String, ByVal sUser As String, ByVal sPassword As String)
+        form.txtServerName.Text = sServer
+        form.txtDBName.Text = sDatabase
+        form.txtUserID.Text = sUser
+        form.txtPassword.Text = sPassword
+    End Sub
+
     ''' <summary>
     ''' Runs the action and answers every message box it shows with the result; returns each box
     ''' as "caption: message".
@@ -32,5 +39,12 @@ Module FormDriver
         action()
         timer.Dispose()
         Return shown
+    End Function
+
+    ''' <summary>The string that a product file holds, through the program's own decryption.</summary>
+    Function Decrypted(ByVal sFileName As String) As String
+        Dim sPlain = IO.Path.GetTempFileName()
+        Call New Solroza.General.clsFunctions().DecryptFile(sFileName, sPlain)
+        Return Text.Encoding.Unicode.GetString(IO.File.ReadAllBytes(sPlain))
     End Function
 End Module

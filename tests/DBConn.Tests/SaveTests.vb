@@ -3,24 +3,11 @@ Public Class SaveTests
     ''' <summary>Where the throwaway MariaDB server of tests/run.sh listens.</summary>
     Private Shared ReadOnly sMySqlHost As String = If(Environment.GetEnvironmentVariable("DBCONN_MYSQL_HOST"), "127.0.0.1")
 
-    Private Shared Sub FillMySql(ByVal form As frmDBConn, ByVal sPassword As String)
-        form.chkMySQL.Checked = True
-        form.txtServerName.Text = sMySqlHost
-        form.txtDBName.Text = "dbconn"
-        form.txtUserID.Text = "dbconn"
-        form.txtPassword.Text = sPassword
-    End Sub
-
-    Private Shared Function Decrypted(ByVal sFileName As String) As String
-        Dim sPlain = IO.Path.GetTempFileName()
-        Call New Solroza.General.clsFunctions().DecryptFile(sFileName, sPlain)
-        Return Text.Encoding.Unicode.GetString(IO.File.ReadAllBytes(sPlain))
-    End Function
-
     <Fact>
     Public Sub TestConnection_MySql_OpensWithTheUsersPasswordOnly()
         Using form = FormDriver.Open()
-            FillMySql(form, "dbconn-pw")
+            form.chkMySQL.Checked = True
+            FormDriver.Fill(form, sMySqlHost, "dbconn", "dbconn", "dbconn-pw")
             Assert.Equal({": Connection Successfull"}, FormDriver.Answer(AddressOf form.btnTestConn.PerformClick))
 
             form.txtPassword.Text = "wrong"
@@ -34,21 +21,20 @@ Public Class SaveTests
     Public Sub SaveInfo_MySql_WritesTheProductFileEncrypted()
         Using form = FormDriver.Open()
             form.cmbProd.SelectedIndex = 27
-            FillMySql(form, "dbconn-pw")
+            form.chkMySQL.Checked = True
+            FormDriver.Fill(form, sMySqlHost, "dbconn", "dbconn", "dbconn-pw")
             Assert.Equal({"DBConn: dorbereldbconnconn.txt file created successfuly"}, FormDriver.Answer(AddressOf form.btnSave.PerformClick))
 
             Dim sSaved = "Server=" & sMySqlHost & ";User ID=dbconn;Password= dbconn-pw;database=dbconn"
             Assert.NotEqual(Text.Encoding.Unicode.GetBytes(sSaved), IO.File.ReadAllBytes("dorbereldbconnconn.txt"))
-            Assert.Equal(sSaved, Decrypted("dorbereldbconnconn.txt"))
+            Assert.Equal(sSaved, FormDriver.Decrypted("dorbereldbconnconn.txt"))
         End Using
     End Sub
 
     <Fact>
     Public Sub Load_ChoosingTheProductAgainFillsTheBoxesFromItsFile()
         Using form = FormDriver.Open()
-            form.txtServerName.Text = "127.0.0.1,1"
-            form.txtDBName.Text = "bank"
-            form.txtUserID.Text = "teller"
+            FormDriver.Fill(form, "127.0.0.1,1", "bank", "teller", "")
             form.txtConnPool.Text = "50"
             form.txtMinPool.Text = "5"
             form.txtConnTimeOut.Text = "3"
