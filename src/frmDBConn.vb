@@ -240,7 +240,7 @@ Public Class frmDBConn
 
         Try
 
-            ' Any decryption or parse failure is swallowed by the inner Catch. The form then keeps
+            ' Any decryption or parse failure is shown by the inner Catch. The form then keeps
             ' whatever fields were filled before the error.
             Try
 
@@ -342,6 +342,7 @@ Public Class frmDBConn
                 Next
 
             Catch ex As Exception
+                MessageBox.Show(ex.Message, "DBConn")
             End Try
 
         Finally

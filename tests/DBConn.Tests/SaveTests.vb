@@ -18,7 +18,7 @@ Public Class SaveTests
     End Sub
 
     <Fact>
-    Public Sub SaveInfo_MySql_WritesTheProductFileEncrypted()
+    Public Sub SaveInfo_MySql_WritesTheProductFileEncryptedAndItLoadsBack()
         Using form = FormDriver.Open()
             form.cmbProd.SelectedIndex = 27
             form.chkMySQL.Checked = True
@@ -28,6 +28,11 @@ Public Class SaveTests
             Dim sSaved = "Server=" & sMySqlHost & ";User ID=dbconn;Password= dbconn-pw;database=dbconn"
             Assert.NotEqual(Text.Encoding.Unicode.GetBytes(sSaved), IO.File.ReadAllBytes("dorbereldbconnconn.txt"))
             Assert.Equal(sSaved, FormDriver.Decrypted("dorbereldbconnconn.txt"))
+
+            form.cmbProd.SelectedIndex = 4
+            form.txtDBName.Text = "dbconn"
+            form.cmbProd.SelectedIndex = 27
+            Assert.Equal({sMySqlHost, "dbconn", "dbconn"}, {form.txtServerName.Text, form.txtDBName.Text, form.txtUserID.Text})
         End Using
     End Sub
 
