@@ -111,7 +111,7 @@ Public Class frmDBConn
     End Sub
 
 
-    Private Sub Form1_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmDBConn_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
 
         ' Setting the index raises SelectedIndexChanged, so the first product's saved settings
         ' load at start-up.
@@ -611,7 +611,7 @@ Public Class frmDBConn
         End If
     End Sub
 
-    Private Sub CheckBox1_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles chkSQL.CheckedChanged
+    Private Sub chkSQL_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles chkSQL.CheckedChanged
         If chkSQL.Checked Then
             ' Unchecking the other boxes raises their CheckedChanged handlers, which also set
             ' chkIntegrated.Enabled. The assignment after them runs last and decides.
