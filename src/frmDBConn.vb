@@ -159,7 +159,7 @@ Public Class frmDBConn
             Dim dlgResult As DialogResult
             Dim sFileContents() As Byte
             Dim sFileName As String
-            Dim sFolder As String
+            Dim sShortFileName As String
 
             ' GetConnString reads sApplicationName as set by the last GetProductFileName call,
             ' which comes from product selection, not from the call below.
@@ -196,7 +196,7 @@ Public Class frmDBConn
             If bSaveFile = True Then
                 sFileContents = System.Text.Encoding.Unicode.GetBytes(sConString)
                 sFileName = GetProductFileName(cmbProd.SelectedIndex)
-                sFolder = sFileName
+                sShortFileName = sFileName
                 ' CurrentDirectory is the process working directory, not necessarily the
                 ' executable's folder. Loading builds the path the same way, so saving and loading
                 ' must run from the same directory.
@@ -209,7 +209,7 @@ Public Class frmDBConn
                 objFn = New Solroza.General.clsFunctions
                 objFn.EncryptFile(sFileName)
 
-                MessageBox.Show(sFolder + " file created successfuly", "DBConn", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                MessageBox.Show(sShortFileName + " file created successfuly", "DBConn", MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
 
         Catch ex As Exception
