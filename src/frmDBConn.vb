@@ -447,7 +447,7 @@ Public Class frmDBConn
                 Case 27      'dorberel distributor
                     ' The file name depends on the typed database name. For example, "north" gives
                     ' "dorberelnorthconn.txt" and an empty box gives "dorberelconn.txt".
-                    sFileNm = "dorberel" & txtDBName.Text.ToString.Trim & "conn.txt"
+                    sFileNm = "dorberel" & txtDBName.Text.Trim & "conn.txt"
                     sApplicationName = "VSTLBSNL"
                 Case 28     'DORBEREL E-PIN Upload
                     sFileNm = "bsnlepinuploadconn.txt"
